@@ -1,5 +1,5 @@
-' Stand-in for the Silverlight plug-in runtime, its browser bridge and the RadGridView grid control:
-' only what the app calls, and the plug-in's part of running an app (Application.Run).
+' Stand-in for the Silverlight plug-in runtime, its browser bridge and the RadGridView grid:
+' what the app calls, and the plug-in's part of running an app (Application.Run).
 
 Namespace System.Windows
 	Public Class UIElement
@@ -10,7 +10,7 @@ Namespace System.Windows
 		Friend ReadOnly Names As New Dictionary(Of String, Object)
 
 		Public Function FindName(name As String) As Object
-			Return If(Names.ContainsKey(name), Names(name), Nothing)
+			Return Names.GetValueOrDefault(name)
 		End Function
 	End Class
 
@@ -91,7 +91,7 @@ Namespace System.Windows.Browser
 		Public Shared ReadOnly Property Window As New HtmlWindow
 	End Class
 
-	' The browser's window: Eval shows the script on standard error, as an error console would; it evaluates nothing.
+	' Eval shows the script on standard error, as a browser's error console would; it evaluates nothing.
 	Public Class HtmlWindow
 		Public Function Eval(code As String) As Object
 			Console.Error.WriteLine(code)
