@@ -1,5 +1,7 @@
 ' Stand-in for the Silverlight plug-in runtime, its browser bridge and the RadGridView grid:
 ' what the app calls, and the plug-in's part of running an app (Application.Run).
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
 
 Namespace System.Windows
 	Public Class UIElement
@@ -39,7 +41,13 @@ Namespace System.Windows
 			Dim queue = Deployment.Current.Dispatcher.Queue
 			While queue.Count > 0
 				Dim work = queue.Dequeue()
-				work.Method.DynamicInvoke(work.Args)
+				Try
+					work.Method.DynamicInvoke(work.Args)
+				Catch ex As TargetInvocationException
+					Dim e As New ApplicationUnhandledExceptionEventArgs With {.ExceptionObject = ex.InnerException}
+					RaiseEvent UnhandledException(Me, e)
+					If Not e.Handled Then ExceptionDispatchInfo.Throw(ex.InnerException)
+				End Try
 			End While
 			RaiseEvent [Exit](Me, EventArgs.Empty)
 		End Sub
