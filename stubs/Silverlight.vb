@@ -101,10 +101,9 @@ Namespace System.Windows.Browser
 
 	' Eval shows the script on standard error, as a browser's error console would; it evaluates nothing.
 	Public Class HtmlWindow
-		Public Function Eval(code As String) As Object
+		Public Sub Eval(code As String)
 			Console.Error.WriteLine(code)
-			Return Nothing
-		End Function
+		End Sub
 	End Class
 End Namespace
 
